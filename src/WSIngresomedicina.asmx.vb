@@ -42,6 +42,49 @@ Public Class WSIngresomedicina
         End Try
     End Function
 
+    <WebMethod()>
+    Public Function datosProductoPorLetra(ByVal letra As String) As List(Of Medicamento)
+        ' The button "1" stands for the names that start with a digit.
+        Return Leer("SELECT codt, descripcion, correlativo, mostrarenreporte FROM medicina WHERE IF(? = '1', descripcion REGEXP '^[0-9]', LEFT(descripcion, 1) = ?) ORDER BY descripcion",
+                    Function(r) New Medicamento With {.CodT = r.GetString(0), .descripcion = r.GetString(1), .correlativo = r.GetInt32(2), .mostrarEnReporte = r.GetBoolean(3)},
+                    letra, letra)
+    End Function
+
+    <WebMethod()>
+    Public Function mostrarEnReporte(ByVal estado As String, ByVal correlativo As Integer) As String
+        Try
+            Using cn = Conectar()
+                Comando(cn, Nothing, "UPDATE medicina SET mostrarenreporte = ? WHERE correlativo = ?", estado = "true", correlativo).ExecuteNonQuery()
+            End Using
+            Return If(estado = "true", "Se mostrara en el reporte", "No se mostrara en el reporte")
+        Catch ex As Exception
+            Return "ERROR: " & ex.Message
+        End Try
+    End Function
+
+    <WebMethod()>
+    Public Function reporteMedicina(ByVal tiporeporte As String, ByVal cantidad As String) As String
+        Try
+            Dim titulos() As String = {"Con menos existencia", "Con mas existencia", "Por Nombre"}
+            Dim ordenes() As String = {"existencia, descripcion", "existencia DESC, descripcion", "descripcion"}
+            Dim tipo As Integer = CInt(tiporeporte) - 1
+            Dim sql = "SELECT codt, descripcion, existencia FROM medicina WHERE mostrarenreporte ORDER BY " & ordenes(tipo)
+            Dim fila As Func(Of IDataRecord, String) =
+                Function(r) String.Format("<tr><td>{0}</td><td>{1}</td><td>{2}</td></tr>", HttpUtility.HtmlEncode(r.GetString(0)), HttpUtility.HtmlEncode(r.GetString(1)), r.GetInt32(2))
+            Dim filas = If(cantidad = "Todos", Leer(sql, fila), Leer(sql & " LIMIT ?", fila, CInt(cantidad)))
+            Dim nombre = Guid.NewGuid().ToString("N") & ".html"
+            Dim carpeta = Server.MapPath("~/reportes")
+            IO.Directory.CreateDirectory(carpeta)
+            IO.File.WriteAllText(IO.Path.Combine(carpeta, nombre),
+                "<!doctype html><html><head><meta charset=""utf-8""/><title>Reporte de medicina</title></head><body>" &
+                "<h1>Reporte de medicina: " & titulos(tipo) & "</h1><p>Fecha: " & DateTime.Now.ToString("dd/MM/yyyy HH:mm") & "</p>" &
+                "<table border=""1""><tr><th>CODIGO</th><th>MEDICAMENTO</th><th>EXISTENCIA</th></tr>" & String.Concat(filas) & "</table></body></html>")
+            Return "../reportes/" & nombre
+        Catch ex As Exception
+            Return "ERROR: " & ex.Message
+        End Try
+    End Function
+
     Private Shared Function Conectar() As MySqlConnection
         Dim cn As New MySqlConnection(WebConfigurationManager.ConnectionStrings("vidasana").ConnectionString)
         cn.Open()
@@ -80,6 +123,13 @@ End Class
 Public Class Producto
     Public Property idproducto As String
     Public Property descripcion As String
+End Class
+
+Public Class Medicamento
+    Public Property CodT As String
+    Public Property descripcion As String
+    Public Property correlativo As Integer
+    Public Property mostrarEnReporte As Boolean
 End Class
 
 Public Class EncabezadoCompra

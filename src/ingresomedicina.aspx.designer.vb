@@ -606,7 +606,7 @@ Namespace ASP
                 "        function productosi(msg) {" & vbCrLf &
                 "            $.each(msg.d, function () {" & vbCrLf &
                 "                var id = this.idproducto;" & vbCrLf &
-                "                var descripcion = this.idproducto;" & vbCrLf &
+                "                var descripcion = this.descripcion;" & vbCrLf &
                 "                //alert("" preveedor con nit "" + nit + "" y nombre "" + nombre);" & vbCrLf &
                 "                $(""#dropproducto"").append($(""<option></option>"").attr(""value"", id).text(descripcion))" & vbCrLf &
                 "            });" & vbCrLf &
