@@ -54,7 +54,8 @@ Public Class IngresoMedicinaTests
 
     <Fact>
     Public Sub GuardarAlmacenaLaCompraYSubeLaExistencia()
-        Dim fecha = Encabezado()
+        Encabezado()
+        Dim fecha = ElegirHoy()
         AgregarLinea("3", "Caja", "Amoxicilina", "2.5")
         AgregarLinea("4", "Frasco", "Ibuprofeno", "10")
         Assert.Equal({"3|Amoxicilina|2.5|7.5", "4|Ibuprofeno|10|40"}, Filas("#detalle tr"))
@@ -71,14 +72,12 @@ Public Class IngresoMedicinaTests
 
     <Fact>
     Public Sub LosAvisosDeLaPaginaNoAgreganNiGuardan()
-        Escribir("txtfactura", "1001")
-        Escribir("txtserie", "A")
-        Elegir("dropproveedor", "Farmacia Central")
+        Encabezado()
         AgregarLinea("3", "Caja", "Amoxicilina", "2.5")
         EsperarMensaje("No ha ingresado una fecha")
         Assert.Empty(Filas("#detalle tr"))
 
-        Encabezado()
+        ElegirHoy()
         web.FindElement(By.Id("btnguardar")).Click()
         EsperarMensaje("No ha ingresado ningun detalle de compra")
         Assert.Equal("0", Valor("SELECT COUNT(*) FROM compra"))
@@ -139,16 +138,18 @@ Public Class IngresoMedicinaTests
         Return lineas
     End Function
 
-    Private Function Encabezado() As String
+    Private Sub Encabezado()
+        Escribir("txtfactura", "1001")
+        Escribir("txtserie", "A")
+        Elegir("dropproveedor", "Farmacia Central")
+    End Sub
+
+    ' Picks today in FECHA's date picker and answers the date it wrote.
+    Private Function ElegirHoy() As String
         web.FindElement(By.Id("txtfecha")).Click()
         Dim hoy = web.FindElement(By.CssSelector("#ui-datepicker-div .ui-datepicker-today a"))
         Esperar(Function() hoy.Displayed)
         hoy.Click()
-        If Campo("txtfactura") = "" Then
-            Escribir("txtfactura", "1001")
-            Escribir("txtserie", "A")
-            Elegir("dropproveedor", "Farmacia Central")
-        End If
         Return Campo("txtfecha")
     End Function
 
