@@ -33,6 +33,8 @@ Public Class IngresoMedicinaTests
             "INSERT INTO unidadmedida (idunidad, descripcion) VALUES (1, 'Caja'), (2, 'Frasco');" &
             "INSERT INTO medicina (codt, descripcion, existencia, mostrarenreporte) VALUES " &
             "('AM1', 'Amoxicilina', 10, TRUE), ('AS1', 'Aspirina', 4, FALSE), ('BE1', 'Bencetacil', 7, TRUE), ('IB1', 'Ibuprofeno', 2, TRUE)")
+        ' From a blank page, so that the page is always loaded anew and never reloaded over the last test's.
+        web.Navigate().GoToUrl("about:blank")
         web.Navigate().GoToUrl(Sitio & "privado/ingresomedicina.aspx")
         Esperar(Function() Opciones("dropproveedor").Length = 3 AndAlso Opciones("dropunidadmedida").Length = 3 AndAlso Opciones("dropproducto").Length = 5)
     End Sub
@@ -98,10 +100,11 @@ Public Class IngresoMedicinaTests
     <Fact>
     Public Sub ElegirQueMedicinasMuestraElReporte()
         web.FindElement(By.Id("btnseleccionartratamientos")).Click()
-        Dim letra = web.FindElement(By.CssSelector(".letras[value='A']"))
-        Esperar(Function() letra.Displayed)
-        letra.Click()
+        Esperar(Function() web.FindElements(By.CssSelector(".fancybox-opened")).Count = 1)
+        web.FindElement(By.CssSelector(".letras[value='A']")).Click()
         Esperar(Function() Filas("#tableMedicamentos tr").Length = 2)
+        ' The page centres the modal again a second after it lists them: click once it stands still.
+        Threading.Thread.Sleep(1500)
         Dim marcas = web.FindElements(By.CssSelector("#tableMedicamentos .checks"))
         Assert.Equal({"AM1|Amoxicilina|", "AS1|Aspirina|"}, Filas("#tableMedicamentos tr"))
         Assert.Equal({True, False}, marcas.Select(Function(m) m.Selected))
@@ -132,7 +135,7 @@ Public Class IngresoMedicinaTests
         Esperar(Function() web.FindElements(By.TagName("td")).Count > 0)
         Dim lineas = Filas("tr").Skip(1).ToArray()
         web.SwitchTo().DefaultContent()
-        Esperar(Function() web.FindElements(By.ClassName("fancybox-close")).Any(Function(c) c.Displayed))
+        Esperar(Function() web.FindElements(By.CssSelector(".fancybox-opened")).Count = 1)
         web.FindElement(By.ClassName("fancybox-close")).Click()
         Esperar(Function() web.FindElements(By.CssSelector("iframe.fancybox-iframe")).Count = 0)
         Return lineas
