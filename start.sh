@@ -11,9 +11,11 @@ dotnet build src/App.vbproj -v quiet -nologo
 
 mkdir -p "$run"
 mariadb-admin --socket="$db/mariadb.sock" shutdown 2>/dev/null || true
-[ -f "$run/fastcgi.pid" ] && kill "$(cat "$run/fastcgi.pid")" 2>/dev/null || true
-[ -f "$run/nginx.pid" ] && kill "$(cat "$run/nginx.pid")" 2>/dev/null || true
-sleep 1
+for pidfile in "$run/fastcgi.pid" "$run/nginx.pid"; do
+    pid=$(cat "$pidfile" 2>/dev/null) || continue
+    # Mono takes a while to let its port go: wait for it to end, and make it end after ten seconds.
+    kill "$pid" 2>/dev/null && { timeout 10 tail --pid="$pid" -f /dev/null || kill -9 "$pid"; } || true
+done
 
 [ -d "$db/mysql" ] || mariadb-install-db --user=mysql --datadir="$db" >"$run/mariadb-install.log"
 mariadbd --user=mysql --datadir="$db" --socket="$db/mariadb.sock" --port=3307 --bind-address=127.0.0.1 \
