@@ -281,8 +281,8 @@ Namespace ASP
                 "                                selectCheck = 'checked';" & vbCrLf &
                 "                            html += '<tr class=""fila"">' +" & vbCrLf &
                 "                            '<td style=""display:none;"" class=""correlativo"">' + correlativo + '</td>' +" & vbCrLf &
-                "                            '<td>' + codt + '</td>' +" & vbCrLf &
-                "                            '<td>' + descripcion + '</td>' +" & vbCrLf &
+                "                            '<td>' + $('<div>').text(codt).html() + '</td>' +" & vbCrLf &
+                "                            '<td>' + $('<div>').text(descripcion).html() + '</td>' +" & vbCrLf &
                 "                            '<td><input class=""checks"" type=""checkbox"" ' + selectCheck + ' /></td>' +" & vbCrLf &
                 "                            '</tr>';" & vbCrLf &
                 vbCrLf &
@@ -315,14 +315,14 @@ Namespace ASP
                 "            function reportesi(msg) {" & vbCrLf &
                 "                var mensaje = msg.d;" & vbCrLf &
                 "                if (mensaje.substring(0, 5) == ""ERROR"")" & vbCrLf &
-                "                    Sexy.error(""<h1>Control Medico Web</h1><br/><p>"" + mensaje + ""</p>"");" & vbCrLf &
+                "                    mensajeerror(mensaje);" & vbCrLf &
                 "                else {" & vbCrLf &
                 "                    abremodal(mensaje);" & vbCrLf &
                 "                }" & vbCrLf &
                 vbCrLf &
                 "            }" & vbCrLf &
                 vbCrLf &
-                "            function reporteno(msg) { }" & vbCrLf &
+                "            function reporteno(msg) { mensajeerror(msg.responseText); }" & vbCrLf &
                 vbCrLf &
                 "            /*---------FIN REPORTE DE MEDICAMENTOS------*/" & vbCrLf &
                 vbCrLf &
@@ -506,8 +506,8 @@ Namespace ASP
                 "                    var codigohtml = '';" & vbCrLf &
                 "                    codigohtml = codigohtml + '<tr>' +" & vbCrLf &
                 "                                        '<td>' + cantidad.value + '</td>' +" & vbCrLf &
-                "                                        '<td style=""display:none;"">' + dropproducto.value + '</td>' +" & vbCrLf &
-                "                                        '<td>' + dropproducto.options[dropproducto.selectedIndex].text + '</td>' +" & vbCrLf &
+                "                                        '<td style=""display:none;"">' + $('<div>').text(dropproducto.value).html() + '</td>' +" & vbCrLf &
+                "                                        '<td>' + $('<div>').text(dropproducto.options[dropproducto.selectedIndex].text).html() + '</td>' +" & vbCrLf &
                 "                                        '<td style=""display:none;"">' + dropunidadmedida.value + '</td>' +" & vbCrLf &
                 "                                        '<td>' + preciounitario.value + '</td>' +" & vbCrLf &
                 "                                        '<td>' + preciounitario.value * cantidad.value + '</td>' +" & vbCrLf &
@@ -585,7 +585,7 @@ Namespace ASP
                 vbCrLf &
                 "        function medicinano(msg) {" & vbCrLf &
                 vbCrLf &
-                "            $.jGrowl(msg.responseText, { theme: 'success' });" & vbCrLf &
+                "            $.jGrowl(msg.responseText, { theme: 'error' });" & vbCrLf &
                 vbCrLf &
                 "        }" & vbCrLf &
                 vbCrLf &

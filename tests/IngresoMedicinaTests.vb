@@ -32,7 +32,7 @@ Public Class IngresoMedicinaTests
             "INSERT INTO proveedor VALUES ('111', 'Farmacia Central'), ('222', 'Distribuidora Sur');" &
             "INSERT INTO unidadmedida (idunidad, descripcion) VALUES (1, 'Caja'), (2, 'Frasco');" &
             "INSERT INTO medicina (codt, descripcion, existencia, mostrarenreporte) VALUES " &
-            "('AM1', 'Amoxicilina', 10, TRUE), ('AS1', 'Aspirina', 4, FALSE), ('BE1', 'Bencetacil', 7, TRUE), ('IB1', 'Ibuprofeno', 2, TRUE)")
+            "('AM1', 'Amoxicilina', 10, TRUE), ('AS1', 'Aspirina <infantil>', 4, FALSE), ('BE1', 'Bencetacil', 7, TRUE), ('IB1', 'Ibuprofeno', 2, TRUE)")
         ' From a blank page, so that the page is always loaded anew and never reloaded over the last test's.
         web.Navigate().GoToUrl("about:blank")
         web.Navigate().GoToUrl(Sitio & "privado/ingresomedicina.aspx")
@@ -51,7 +51,7 @@ Public Class IngresoMedicinaTests
     Public Sub LasListasSeLlenanDesdeLaBaseDeDatos()
         Assert.Equal({"Seleccione un proveedor", "Distribuidora Sur", "Farmacia Central"}, Opciones("dropproveedor"))
         Assert.Equal({"Seleccione Unidad", "Caja", "Frasco"}, Opciones("dropunidadmedida"))
-        Assert.Equal({"Seleccione producto", "Amoxicilina", "Aspirina", "Bencetacil", "Ibuprofeno"}, Opciones("dropproducto"))
+        Assert.Equal({"Seleccione producto", "Amoxicilina", "Aspirina <infantil>", "Bencetacil", "Ibuprofeno"}, Opciones("dropproducto"))
     End Sub
 
     <Fact>
@@ -59,15 +59,15 @@ Public Class IngresoMedicinaTests
         Encabezado()
         Dim fecha = ElegirHoy()
         AgregarLinea("3", "Caja", "Amoxicilina", "2.5")
-        AgregarLinea("4", "Frasco", "Ibuprofeno", "10")
-        Assert.Equal({"3|Amoxicilina|2.5|7.5", "4|Ibuprofeno|10|40"}, Filas("#detalle tr"))
+        AgregarLinea("4", "Frasco", "Aspirina <infantil>", "10")
+        Assert.Equal({"3|Amoxicilina|2.5|7.5", "4|Aspirina <infantil>|10|40"}, Filas("#detalle tr"))
         Assert.Equal("47.5", Campo("txttotal"))
 
         web.FindElement(By.Id("btnguardar")).Click()
         EsperarMensaje("Compra guardada correctamente")
         Assert.Equal($"1001|A|111|{fecha}|{Usuario}|47.50", Valor("SELECT CONCAT_WS('|', factura, serie, nitproveedor, DATE_FORMAT(fecha, '%d/%m/%Y'), idusuario, total) FROM compra"))
-        Assert.Equal("AM1|1|3|2.50|7.50,IB1|2|4|10.00|40.00", Valor("SELECT GROUP_CONCAT(CONCAT_WS('|', idmedicina, idunidadmedida, cantidad, preciounitario, subtotal) ORDER BY idmedicina) FROM compradetalle"))
-        Assert.Equal("13,4,7,6", Valor("SELECT GROUP_CONCAT(existencia ORDER BY codt) FROM medicina"))
+        Assert.Equal("AM1|1|3|2.50|7.50,AS1|2|4|10.00|40.00", Valor("SELECT GROUP_CONCAT(CONCAT_WS('|', idmedicina, idunidadmedida, cantidad, preciounitario, subtotal) ORDER BY idmedicina) FROM compradetalle"))
+        Assert.Equal("13,8,7,2", Valor("SELECT GROUP_CONCAT(existencia ORDER BY codt) FROM medicina"))
         Assert.Empty(Filas("#detalle tr"))
         Assert.Equal({"", "", "0"}, {Campo("txtfecha"), Campo("txtfactura"), Campo("txttotal")})
     End Sub
@@ -106,7 +106,7 @@ Public Class IngresoMedicinaTests
         ' The page centres the modal again a second after it lists them: click once it stands still.
         Threading.Thread.Sleep(1500)
         Dim marcas = web.FindElements(By.CssSelector("#tableMedicamentos .checks"))
-        Assert.Equal({"AM1|Amoxicilina|", "AS1|Aspirina|"}, Filas("#tableMedicamentos tr"))
+        Assert.Equal({"AM1|Amoxicilina|", "AS1|Aspirina <infantil>|"}, Filas("#tableMedicamentos tr"))
         Assert.Equal({True, False}, marcas.Select(Function(m) m.Selected))
 
         marcas(1).Click()
