@@ -724,9 +724,8 @@ Namespace ASP
         Private Function __BuildControl__control4() As HtmlAnchor
             Dim anchor As HtmlAnchor = New HtmlAnchor()
             anchor.HRef = "empresa.aspx"
-            Dim linkText As LiteralControl = Me.__BuildControl__control5()
-            Dim parser As IParserAccessor = CType(anchor, IParserAccessor)
-            parser.AddParsedSubObject(linkText)
+            Dim parser As IParserAccessor = anchor
+            parser.AddParsedSubObject(Me.__BuildControl__control5())
             Me.__PageInspector_SetTraceData(New Object() {anchor, Nothing, 25740, 55, False})
             Return anchor
         End Function
@@ -983,21 +982,12 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControlTree(ByVal __ctrl As privado_ingresomedicina_aspx)
             Me.InitializeCulture()
-            Dim pageStart As LiteralControl = Me.__BuildControl__control2()
-            Dim userLabel As Label
-            Dim sidebar As LiteralControl
-            Dim companyLink As HtmlAnchor
-            Dim pageEnd As LiteralControl
-            Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-            parser.AddParsedSubObject(pageStart)
-            userLabel = Me.__BuildControlusuario()
-            parser.AddParsedSubObject(userLabel)
-            sidebar = Me.__BuildControl__control3()
-            parser.AddParsedSubObject(sidebar)
-            companyLink = Me.__BuildControl__control4()
-            parser.AddParsedSubObject(companyLink)
-            pageEnd = Me.__BuildControl__control6()
-            parser.AddParsedSubObject(pageEnd)
+            Dim parser As IParserAccessor = __ctrl
+            parser.AddParsedSubObject(Me.__BuildControl__control2())
+            parser.AddParsedSubObject(Me.__BuildControlusuario())
+            parser.AddParsedSubObject(Me.__BuildControl__control3())
+            parser.AddParsedSubObject(Me.__BuildControl__control4())
+            parser.AddParsedSubObject(Me.__BuildControl__control6())
         End Sub
 
         <DebuggerNonUserCode()>
