@@ -25,9 +25,9 @@ Public Class WSIngresomedicina
     Public Function GuardarIngresoMedicina(ByVal arregloEncabezado As List(Of EncabezadoCompra), ByVal arregloDetalle As List(Of DetalleCompra)) As String
         Try
             Using cn = Conectar(), tr = cn.BeginTransaction()
-                Dim e = arregloEncabezado(0)
+                Dim encabezado = arregloEncabezado(0)
                 Dim compra = Comando(cn, tr, "INSERT INTO compra (factura, serie, nitproveedor, fecha, idusuario, total) VALUES (?, ?, ?, ?, ?, ?)",
-                                     e.factura, e.serie, e.nitproveedor, e.fecha, e.idusuario, e.total)
+                                     encabezado.factura, encabezado.serie, encabezado.nitproveedor, encabezado.fecha, encabezado.idusuario, encabezado.total)
                 compra.ExecuteNonQuery()
                 For Each d In arregloDetalle
                     Comando(cn, tr, "INSERT INTO compradetalle (idcompra, idmedicina, idunidadmedida, cantidad, preciounitario, subtotal) VALUES (?, ?, ?, ?, ?, ?)",
