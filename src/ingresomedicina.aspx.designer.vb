@@ -585,7 +585,7 @@ Namespace ASP
                 vbCrLf &
                 "        function medicinano(msg) {" & vbCrLf &
                 vbCrLf &
-                "            $.jGrowl(msg.responseText, { theme: 'error' });" & vbCrLf &
+                "            mensajeerror(msg.responseText);" & vbCrLf &
                 vbCrLf &
                 "        }" & vbCrLf &
                 vbCrLf &
